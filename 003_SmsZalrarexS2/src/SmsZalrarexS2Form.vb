@@ -21,7 +21,7 @@ Public Class SmsZalrarexS2Form
         FileReader.Close()
 
         AxObdaNex1.Port = Str1
-        AxObdaNex1.Baud = ObdaNex.TxBaudRate.tbr19200
+        AxObdaNex1.Baud = ObdaNex.TxBaudRate.br19200
         AxObdaNex1.InitString = Str2
         AxObdaNex1.PrefixString = Str3
         AxObdaNex1.SendTo = Str4
@@ -36,7 +36,7 @@ Public Class SmsZalrarexS2Form
 
     Private Sub AxObdaNex1_OnNotification(ByVal sender As Object, ByVal e As AxObdaNex.IObdaNexEvents_OnNotificationEvent) Handles AxObdaNex1.OnNotification
         Select Case e.theState
-            Case ObdaNex.TxState.tstFailed
+            Case ObdaNex.TxState.sError
                 Resultat = False
         End Select
     End Sub

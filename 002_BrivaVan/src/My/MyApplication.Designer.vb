@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.BrivaVan.MainForm
+            Me.MainForm = Global.BrivaVan.ActikeyForm
         End Sub
     End Class
 End Namespace
