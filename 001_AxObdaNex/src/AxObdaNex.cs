@@ -764,6 +764,29 @@ namespace AxObdaNex
         }
         
         /// <summary>
+        /// Where AxHost cannot create the ActiveX control (no COM, as under Mono, where its
+        /// CreateHandle throws NotSupportedException), the control is the one CreateObject makes
+        /// for the ProgId, and its events reach the multicaster directly, since no connection
+        /// point cookie can be made there.
+        /// </summary>
+        protected override void CreateHandle()
+        {
+            try
+            {
+                base.CreateHandle();
+            }
+            catch (System.NotSupportedException)
+            {
+                if ((this.ocx == null))
+                {
+                    this.ocx = ((ObdaNex.IObdaNex)(Microsoft.VisualBasic.Interaction.CreateObject("ObdaNex.ObdaNex")));
+                    this.eventMulticaster = new AxObdaNexEventMulticaster(this);
+                    ((ObdaNex.IObdaNexEvents_Event)(this.ocx)).OnNotification += this.eventMulticaster.OnNotification;
+                }
+            }
+        }
+        
+        /// <summary>
         /// A failed cast is swallowed and leaves ocx null. After that, every forwarded member
         /// throws InvalidActiveXStateException, while Text and Enabled fall back to their base
         /// values.
