@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Diagnostics;
 using System.Windows.Forms;
 using ObdaNex;
 using Xunit;
@@ -34,6 +35,11 @@ public class AxObdaNexTests
             sms.Baud = TxBaudRate.br19200;
 
             sms.Send();
+            Assert.Equal(new[] { "sSending " }, received);
+            for (var waited = Stopwatch.StartNew(); received.Count < 2 && waited.ElapsedMilliseconds < 10000;)
+            {
+                Application.DoEvents();
+            }
 
             Assert.Equal(2, received.Count);
             Assert.Equal("sSending ", received[0]);

@@ -28,16 +28,17 @@ Public Class SmsZalrarexS2Form
         AxObdaNex1.Text = Str5
         AxObdaNex1.Send()
 
-        ' The flag is written as it stands when Send returns, so a failure notified later is not
-        ' recorded.
-        RenvoiResultat()
+        ' The result is written once the control notifies it, which may be after Send returns.
 
     End Sub
 
     Private Sub AxObdaNex1_OnNotification(ByVal sender As Object, ByVal e As AxObdaNex.IObdaNexEvents_OnNotificationEvent) Handles AxObdaNex1.OnNotification
         Select Case e.theState
+            Case ObdaNex.TxState.sSent
+                RenvoiResultat()
             Case ObdaNex.TxState.sError
                 Resultat = False
+                RenvoiResultat()
         End Select
     End Sub
 

@@ -9,6 +9,7 @@ namespace ObdaNexStub
     using System.IO;
     using System.Runtime.InteropServices;
     using System.Text;
+    using System.Threading;
     using ObdaNex;
 
     [ProgId("ObdaNex.ObdaNex")]
@@ -44,9 +45,16 @@ namespace ObdaNexStub
         public TxBiDiMode BiDiMode { get; set; }
         public short Cursor { get; set; }
 
+        /// <summary>Notifies sSending, and reports sSent or sError later, from the form's message
+        /// loop, after Send has returned, as the device does.</summary>
         public void Send()
         {
             Notify(TxState.sSending, "");
+            SynchronizationContext.Current.Post(_ => Transmit(), null);
+        }
+
+        void Transmit()
+        {
             try
             {
                 using (var modem = new FileStream(Port, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 1))
