@@ -24,6 +24,7 @@ Public Class ZalrarexS2CheckerForm
                     Dim monProcess As New Process
                     monProcess.StartInfo.FileName = Application.StartupPath + "\ZalrarexS2.exe"
                     monProcess.StartInfo.CreateNoWindow = True ' ZalrarexS2 se lance sans afficher de la fenêtre Dos (console)
+                    monProcess.StartInfo.UseShellExecute = False
                     monProcess.Start()
 
                     ' Close does not leave this method, so the reader is still closed and the file
