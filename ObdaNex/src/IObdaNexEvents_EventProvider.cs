@@ -15,26 +15,8 @@ namespace ObdaNex {
         
         /// <summary> Connects to connection point for IObdaNexEvents</summary>
         void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
-            System.Guid tempGuid = new System.Guid(new byte[] {
-                        254,
-                        198,
-                        229,
-                        109,
-                        138,
-                        178,
-                        233,
-                        72,
-                        170,
-                        182,
-                        255,
-                        3,
-                        235,
-                        40,
-                        210,
-                        70});
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref tempGuid, out tempConnectionPoint);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tempConnectionPoint));
+            System.Guid eventInterfaceId = typeof(IObdaNexEvents).GUID;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
