@@ -87,8 +87,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("DrawTextBiDiModeFlags", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = this.ocx.DrawTextBiDiModeFlags(flags);
-            return ret;
+            return this.ocx.DrawTextBiDiModeFlags(flags);
         }
         
         public virtual int DrawTextBiDiModeFlagsReadingOnly()
@@ -97,8 +96,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("DrawTextBiDiModeFlagsReadingOnly", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = this.ocx.DrawTextBiDiModeFlagsReadingOnly();
-            return ret;
+            return this.ocx.DrawTextBiDiModeFlagsReadingOnly();
         }
         
         public virtual ObdaNex.TxAlignment GetControlsAlignment()
@@ -107,8 +105,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("GetControlsAlignment", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            ObdaNex.TxAlignment ret = this.ocx.GetControlsAlignment();
-            return ret;
+            return this.ocx.GetControlsAlignment();
         }
         
         public virtual void InitiateAction()
@@ -126,8 +123,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("IsRightToLeft", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool ret = this.ocx.IsRightToLeft();
-            return ret;
+            return this.ocx.IsRightToLeft();
         }
         
         public virtual bool UseRightToLeftAlignment()
@@ -136,8 +132,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("UseRightToLeftAlignment", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool ret = this.ocx.UseRightToLeftAlignment();
-            return ret;
+            return this.ocx.UseRightToLeftAlignment();
         }
         
         public virtual bool UseRightToLeftReading()
@@ -146,8 +141,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("UseRightToLeftReading", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool ret = this.ocx.UseRightToLeftReading();
-            return ret;
+            return this.ocx.UseRightToLeftReading();
         }
         
         public virtual bool UseRightToLeftScrollBar()
@@ -156,8 +150,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("UseRightToLeftScrollBar", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool ret = this.ocx.UseRightToLeftScrollBar();
-            return ret;
+            return this.ocx.UseRightToLeftScrollBar();
         }
         
         /// <summary>
@@ -169,8 +162,7 @@ namespace AxObdaNex
             {
                 throw new AxHost.InvalidActiveXStateException("ClassNameIs", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool ret = this.ocx.ClassNameIs(name);
-            return ret;
+            return this.ocx.ClassNameIs(name);
         }
         #endregion
         #region Properties
