@@ -2,30 +2,30 @@ Public Class SmsZalrarexS2Form
 
     Dim Resultat As Boolean = True
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SmsZalrarexS2Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Visible = False
 
         Dim FileReader As System.IO.StreamReader
         FileReader = New System.IO.StreamReader(System.Windows.Forms.Application.StartupPath & "\SmsZalrarexS2.txt")
-        Dim Str1 As String
-        Dim Str2 As String
-        Dim Str3 As String
-        Dim Str4 As String
-        Dim Str5 As String
+        Dim PortName As String
+        Dim InitString As String
+        Dim PrefixString As String
+        Dim Recipient As String
+        Dim Message As String
         ' The lines are, in order: port, init string, prefix, recipient and message.
-        Str1 = FileReader.ReadLine
-        Str2 = FileReader.ReadLine
-        Str3 = FileReader.ReadLine
-        Str4 = FileReader.ReadLine
-        Str5 = FileReader.ReadLine
+        PortName = FileReader.ReadLine
+        InitString = FileReader.ReadLine
+        PrefixString = FileReader.ReadLine
+        Recipient = FileReader.ReadLine
+        Message = FileReader.ReadLine
         FileReader.Close()
 
-        AxObdaNex1.Port = Str1
+        AxObdaNex1.Port = PortName
         AxObdaNex1.Baud = ObdaNex.TxBaudRate.br19200
-        AxObdaNex1.InitString = Str2
-        AxObdaNex1.PrefixString = Str3
-        AxObdaNex1.SendTo = Str4
-        AxObdaNex1.Text = Str5
+        AxObdaNex1.InitString = InitString
+        AxObdaNex1.PrefixString = PrefixString
+        AxObdaNex1.SendTo = Recipient
+        AxObdaNex1.Text = Message
         AxObdaNex1.Send()
 
         ' The result is written once the control notifies it, which may be after Send returns.
